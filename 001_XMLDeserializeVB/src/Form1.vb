@@ -1,0 +1,51 @@
+Imports System.Xml.Serialization
+Imports System.IO
+
+
+Partial Public Class Form1
+
+	Public Sub New()
+		MyBase.New()
+
+		'This call is required by the Windows Form Designer.
+		InitializeComponent()
+
+		'Add any initialization after the InitializeComponent() call
+
+	End Sub
+
+	<STAThread()> _
+	Public Shared Sub Main()
+		Application.Run(New Form1())
+	End Sub
+
+	''' <summary>
+	''' Wired to btnLoad despite its name. Cancelling the dialog leaves all fields unchanged.
+	''' </summary>
+	Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoad.Click
+		Dim f As String
+		Dim p As Person
+
+		If (openXMLFile.ShowDialog() = DialogResult.OK) Then
+			Dim ser As XmlSerializer
+			Dim xt As StreamReader
+			ser = New XmlSerializer(GetType(Person))
+			f = openXMLFile.FileName
+			xt = New StreamReader(f)
+			' Throws InvalidOperationException when the root is not person or a value does not
+			' parse.
+			p = CType(ser.Deserialize(xt), Person)
+			xt.Close()
+
+			txtName.Text = p.Name
+			txtAge.Text = CStr(p.Age)
+			If p.Sex = Gender.Female Then
+				cmbGender.SelectedIndex = cmbGender.FindString("Female")
+			ElseIf p.Sex = Gender.Male Then
+				cmbGender.SelectedIndex = cmbGender.FindString("Male")
+			End If
+			txtWeight.Text = CStr(p.Weight)
+		End If
+	End Sub
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Names are the text the gender element must hold; renaming one changes the file format.
+''' </summary>
+Public Enum Gender
+    Male
+    Female
+End Enum
