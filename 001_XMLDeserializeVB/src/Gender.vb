@@ -1,5 +1,5 @@
 ''' <summary>
-''' Names are the text the gender element must hold; renaming one changes the file format.
+''' Names are the text the sex element must hold; renaming one changes the file format.
 ''' </summary>
 Public Enum Gender
     Male

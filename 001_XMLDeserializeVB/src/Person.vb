@@ -29,7 +29,7 @@ Imports System.Xml.Serialization
         End Set
     End Property
 
-    <XmlElement("gender")> Public Property Sex() As Gender
+    <XmlElement("sex")> Public Property Sex() As Gender
         Get
             Return _sex
         End Get
