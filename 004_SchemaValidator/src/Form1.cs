@@ -169,8 +169,6 @@ namespace SchemaValidator
 
 				//put XMLTextReader into XMLValidatingReader with the in-memory schema
 				XmlValidatingReader validatingReader = new XmlValidatingReader(reader);
-				// Stops the reader from fetching external resources named by the document.
-				validatingReader.XmlResolver = null;
 				// Hands the whole collection over, so every schema added in btnChooseSchema_Click
 				// applies to this document.
 				validatingReader.Schemas.Add(schemaToValidateAgainst);
