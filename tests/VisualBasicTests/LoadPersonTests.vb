@@ -9,14 +9,14 @@ Public Class LoadPersonTests
             "<person xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"" xmlns:xsd=""http://www.w3.org/2001/XMLSchema"" weight=""61"">" & vbCrLf &
             "  <name>Ann</name>" & vbCrLf & "  <age>34</age>" & vbCrLf & "  <sex>Female</sex>" & vbCrLf & "</person>")
         Using form As New XMLDeserialize_VB.Form1()
-            Dim fields As String() = {"txtName", "txtAge", "cmbGender", "txtWeight"}
+            Dim shown = Function() {"txtName", "txtAge", "cmbGender", "txtWeight"}.Select(Function(f) CType(Hidden(form, f), Control).Text)
             Click(form, "btnLoad", "openXMLFile", filePath)
-            Assert.Equal({"Ann", "34", "Female", "61"}, fields.Select(Function(f) CType(Hidden(form, f), Control).Text))
+            Assert.Equal({"Ann", "34", "Female", "61"}, shown())
 
             ' Cancel leaves every field as it was, a typed one too.
             CType(Hidden(form, "txtName"), TextBox).Text = "Typed"
             Click(form, "btnLoad", "openXMLFile", Nothing)
-            Assert.Equal({"Typed", "34", "Female", "61"}, fields.Select(Function(f) CType(Hidden(form, f), Control).Text))
+            Assert.Equal({"Typed", "34", "Female", "61"}, shown())
         End Using
     End Sub
 End Class

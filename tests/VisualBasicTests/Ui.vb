@@ -10,6 +10,8 @@ Imports Xunit
 ''' modal loops, answers its file dialog and closes each message box.
 ''' </summary>
 Module Ui
+    Private Const Declared As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.DeclaredOnly
+
     ''' <summary>
     ''' A folder that is never deleted, so the folder the file dialog remembers always exists.
     ''' </summary>
@@ -25,9 +27,9 @@ Module Ui
     Public Function Hidden(ByVal owner As Object, ByVal name As String) As Object
         Dim type As Type = owner.GetType()
         Do
-            Dim field = type.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
+            Dim field = type.GetField(name, Declared)
             If field IsNot Nothing Then Return field.GetValue(owner)
-            Dim member = type.GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
+            Dim member = type.GetProperty(name, Declared)
             If member IsNot Nothing Then Return member.GetValue(owner)
             type = type.BaseType
         Loop
