@@ -138,6 +138,12 @@ namespace SchemaValidator
 				{
 					schemaToValidateAgainst.Add(XmlSchema.Read(schemaReader,eventHandler));
 				}
+				catch (Exception ex)
+				{
+					// A schema that cannot be read or compiled is reported, and the buttons keep their state.
+					MessageBox.Show(ex.Message, "Invalid XSD File", MessageBoxButtons.OK, MessageBoxIcon.Error);
+					return;
+				}
 				finally
 				{
 					// Closes the file even when the handler throws, so a rejected schema file is
@@ -183,6 +189,11 @@ namespace SchemaValidator
 				try
 				{
 					while (validatingReader.Read());
+				}
+				catch (XmlException ex)
+				{
+					// A document that is not well-formed is reported with the errors found before it.
+					errors.Add(ex.Message);
 				}
 				finally
 				{

@@ -34,13 +34,13 @@ public class SchemaValidatorTests
     }
 
     [Fact]
-    public void ASchemaWithAnErrorThrowsAndChangesNothing()
+    public void ASchemaWithAnErrorIsReportedAndChangesNothing()
     {
         string bad = Ui.File("bad.xsd", "<xs:schema xmlns:xs='http://www.w3.org/2001/XMLSchema'><xs:element name='a' size='1'/></xs:schema>");
         using (var form = new SchemaValidator.Form1())
         {
-            var error = Assert.Throws<Exception>(() => Ui.Click(form, "btnChooseSchema", "openXSDFile", bad));
-            Assert.Equal("The XSD file is not valid...", error.Message);
+            Assert.Equal(new[] { "Invalid XSD File\nThe XSD file is not valid..." },
+                Ui.Click(form, "btnChooseSchema", "openXSDFile", bad));
             Assert.False(Ui.Get<Button>(form, "btnValidate").Enabled);
             Assert.True(Ui.Get<Button>(form, "btnChooseSchema").Enabled);
         }
@@ -50,6 +50,7 @@ public class SchemaValidatorTests
     public void ReportsEachDocumentsOwnErrors()
     {
         string invalid = Ui.File("invalid.xml", "<people><person><name>Ann</name><age>-3</age><extra/></person></people>");
+        string broken = Ui.File("broken.xml", "<people><person></people>");
         string valid = Ui.File("valid.xml", "<people><person><name>Ann</name><age>34</age></person><person><name>Bo</name><age>7</age></person></people>");
         string schema;
         using (var form = Loaded(out schema))
@@ -59,6 +60,10 @@ public class SchemaValidatorTests
             Assert.Contains("* The 'age' element has an invalid value according to its data type.", report);
             Assert.Contains("* The element 'person' has invalid child element 'extra'.", report);
             Assert.Equal(2, report.Split('*').Length - 1);
+
+            report = Assert.Single(Ui.Click(form, "btnValidate", "openXMLFile", broken));
+            Assert.Contains(" is NOT schema-valid.", report);
+            Assert.Contains("* The 'person' start tag on line 1 position 10 does not match the end tag of 'people'.", report);
 
             Assert.Equal(new[] { "Schema-Valid XML Document\nThe XML file " + valid + " is schema-valid!" },
                 Ui.Click(form, "btnValidate", "openXMLFile", valid));
