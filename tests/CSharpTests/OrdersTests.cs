@@ -27,7 +27,17 @@ public class OrdersTests
     public void OpeningAFileListsItsOrders()
     {
         using (var form = Opened())
-            Assert.Equal(new[] { "Order 1", "Order 2" }, Ui.Get<ComboBox>(form, "cmbOrders").Items.Cast<string>());
+        {
+            var orders = Ui.Get<ComboBox>(form, "cmbOrders");
+            Assert.Equal(new[] { "Order 1", "Order 2" }, orders.Items.Cast<string>());
+
+            // A file of another kind is reported and leaves the list as it was; one with no orders empties it.
+            Assert.Equal(new[] { "Not an Orders File\nThere is an error in XML document (1, 2)." },
+                Ui.Click(form, "btnOpenFile", "openXMLFile", Ui.File("person.xml", "<person><name>Ann</name></person>")));
+            Assert.Equal(2, orders.Items.Count);
+            Assert.Empty(Ui.Click(form, "btnOpenFile", "openXMLFile", Ui.File("no-orders.xml", "<orders xmlns='http://zallafen/xmlfordotnet'/>")));
+            Assert.Empty(orders.Items);
+        }
     }
 
     [Fact]

@@ -205,14 +205,25 @@ namespace XSDGeneratedClassDemo_CSharp
 				XmlSerializer xs = new XmlSerializer(typeof(orders));
 				// The using block closes the file as soon as deserializing ends, so the file is
 				// not held open while the form shows it.
-				using (StreamReader sr = new StreamReader(openXMLFile.FileName))
-					o = (orders)xs.Deserialize(sr);
+				try
+				{
+					using (StreamReader sr = new StreamReader(openXMLFile.FileName))
+						o = (orders)xs.Deserialize(sr);
+				}
+				catch (InvalidOperationException ex)
+				{
+					// A file that is not an orders document is reported, and the list keeps its orders.
+					Cursor.Current = Cursors.Default;
+					MessageBox.Show(ex.Message, "Not an Orders File", MessageBoxButtons.OK, MessageBoxIcon.Error);
+					return;
+				}
 
 				// Place the order list into the Order combobox.
 				cmbOrders.Items.Clear();
 				// Combo entry i stands for o.order[i], and the selection handler relies on that
 				// order, so entries must stay in array order.
-				for(int i=0;i<o.order.Length;i++)
+				// order is null when the file holds no order.
+				for(int i=0;o.order != null && i<o.order.Length;i++)
 					cmbOrders.Items.Add("Order " + (i+1).ToString());
 
 				// Reset the cursor.
