@@ -32,10 +32,16 @@ Partial Public Class Form1
 			ser = New XmlSerializer(GetType(Person))
 			f = openXMLFile.FileName
 			xt = New StreamReader(f)
-			' Throws InvalidOperationException when the root is not person or a value does not
-			' parse.
-			p = CType(ser.Deserialize(xt), Person)
-			xt.Close()
+			' Deserialize throws InvalidOperationException when the root is not person or a value
+			' does not parse; that is reported, the file closed and the fields left as they were.
+			Try
+				p = CType(ser.Deserialize(xt), Person)
+			Catch ex As InvalidOperationException
+				MessageBox.Show(ex.Message, "Not a Person File", MessageBoxButtons.OK, MessageBoxIcon.Error)
+				Exit Sub
+			Finally
+				xt.Close()
+			End Try
 
 			txtName.Text = p.Name
 			txtAge.Text = CStr(p.Age)

@@ -17,6 +17,11 @@ Public Class LoadPersonTests
             CType(Hidden(form, "txtName"), TextBox).Text = "Typed"
             Click(form, "btnLoad", "openXMLFile", Nothing)
             Assert.Equal({"Typed", "34", "Female", "61"}, shown())
+
+            ' A file that is not a person is reported, and the fields stay as they were.
+            Assert.Equal({"Not a Person File" & vbLf & "There is an error in XML document (1, 2)."},
+                Click(form, "btnLoad", "openXMLFile", TestFile("orders.xml", "<orders><order/></orders>")))
+            Assert.Equal({"Typed", "34", "Female", "61"}, shown())
         End Using
     End Sub
 End Class
