@@ -20,18 +20,16 @@ Partial Public Class Form1
 	End Sub
 
 	''' <summary>
-	''' Wired to btnLoad despite its name. Cancelling the dialog leaves all fields unchanged.
+	''' Cancelling the dialog leaves all fields unchanged.
 	''' </summary>
-	Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoad.Click
-		Dim f As String
+	Private Sub btnLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoad.Click
 		Dim p As Person
 
 		If (openXMLFile.ShowDialog() = DialogResult.OK) Then
 			Dim ser As XmlSerializer
 			Dim xt As StreamReader
 			ser = New XmlSerializer(GetType(Person))
-			f = openXMLFile.FileName
-			xt = New StreamReader(f)
+			xt = New StreamReader(openXMLFile.FileName)
 			' Deserialize throws InvalidOperationException when the root is not person or a value
 			' does not parse; that is reported, the file closed and the fields left as they were.
 			Try
