@@ -138,21 +138,19 @@ namespace XMLSerialization_VB
             // form unchanged.
             if (this.saveXMLFile.ShowDialog() == DialogResult.OK)
             {
-                XmlSerializer serializer;
                 Person objectToSerialize = new Person();
                 objectToSerialize.Name = this.txtName.Text;
                 // Conversions.ToInteger throws on empty or non-numeric text, so a blank or
                 // mistyped age aborts the save after the dialog has already closed. A fractional
                 // entry is rounded, not rejected.
                 objectToSerialize.Age = Conversions.ToInteger(this.txtAge.Text);
-                string text1 = this.cmbGender.Text;
                 // The combo is a DropDownList, so Text is only ever empty, "Male" or "Female".
                 // With nothing picked neither branch runs and Sex keeps its default, Male.
-                if (Operators.CompareString(text1, "Male", false) == 0)
+                if (this.cmbGender.Text == "Male")
                 {
                     objectToSerialize.Sex = Gender.Male;
                 }
-                else if (Operators.CompareString(text1, "Female", false) == 0)
+                else if (this.cmbGender.Text == "Female")
                 {
                     objectToSerialize.Sex = Gender.Female;
                 }
@@ -163,7 +161,7 @@ namespace XMLSerialization_VB
                 // Serialize throws, Close is never reached and the file stays open until the
                 // writer is finalized.
                 StreamWriter txtWriter = new StreamWriter(this.saveXMLFile.FileName);
-                (serializer = new XmlSerializer(typeof(Person))).Serialize(txtWriter, objectToSerialize);
+                new XmlSerializer(typeof(Person)).Serialize(txtWriter, objectToSerialize);
                 txtWriter.Close();
                 // This message is only reached when the write completed, so it always names a file
                 // that now holds the XML.
