@@ -45,7 +45,7 @@ Partial Public Class Form1
         ' display the file dialog box for the user to select the file to save as
         ' will create a new file if it doesn't currently exist.
         Dim doc As XmlDocument
-        Dim nodeBook, nodeTitle, nodePrice, nodeYear, nodeAuthor, nodeAuthor1 As XmlElement
+        Dim nodeBook, nodeTitle, nodeYear, nodeAuthors, nodeAuthor As XmlElement
         Dim attrPrice As XmlAttribute
         Dim ndText As XmlText
 
@@ -94,30 +94,30 @@ Partial Public Class Form1
 
 
             ' create the <authors> container node for multiple authors
-            nodeAuthor = doc.CreateElement("authors")
+            nodeAuthors = doc.CreateElement("authors")
             ' Empty author boxes are skipped, but whitespace-only text still counts as an author;
             ' if all three are empty an empty <authors/> element is still written.
             If txtAuthor1.Text.Length > 0 Then
                 ' Each CreateElement returns a new node, so reusing this variable for every author
                 ' does not overwrite an earlier one.
-                nodeAuthor1 = doc.CreateElement("author")
-                nodeAuthor1.AppendChild(doc.CreateTextNode(txtAuthor1.Text))
-                nodeAuthor.AppendChild(nodeAuthor1)
+                nodeAuthor = doc.CreateElement("author")
+                nodeAuthor.AppendChild(doc.CreateTextNode(txtAuthor1.Text))
+                nodeAuthors.AppendChild(nodeAuthor)
             End If
 
             If txtAuthor2.Text.Length > 0 Then
-                nodeAuthor1 = doc.CreateElement("author")
-                nodeAuthor1.AppendChild(doc.CreateTextNode(txtAuthor2.Text))
-                nodeAuthor.AppendChild(nodeAuthor1)
+                nodeAuthor = doc.CreateElement("author")
+                nodeAuthor.AppendChild(doc.CreateTextNode(txtAuthor2.Text))
+                nodeAuthors.AppendChild(nodeAuthor)
             End If
 
             If txtAuthor3.Text.Length > 0 Then
-                nodeAuthor1 = doc.CreateElement("author")
-                nodeAuthor1.AppendChild(doc.CreateTextNode(txtAuthor3.Text))
-                nodeAuthor.AppendChild(nodeAuthor1)
+                nodeAuthor = doc.CreateElement("author")
+                nodeAuthor.AppendChild(doc.CreateTextNode(txtAuthor3.Text))
+                nodeAuthors.AppendChild(nodeAuthor)
             End If
 
-            nodeBook.AppendChild(nodeAuthor)
+            nodeBook.AppendChild(nodeAuthors)
 
             ' An existing file at this path is overwritten.
             doc.Save(saveXMLFile.FileName)
