@@ -26,7 +26,7 @@ namespace XSDGeneratedClassDemo_CSharp
 		/// <summary>
 		/// Null until a file has been loaded.
 		/// </summary>
-		private orders o = null;
+		private orders oOrders = null;
 		/// <summary>
 		/// Required designer variable.
 		/// </summary>
@@ -124,7 +124,7 @@ namespace XSDGeneratedClassDemo_CSharp
 			this.cmbOrders.Name = "cmbOrders";
 			this.cmbOrders.Size = new System.Drawing.Size(121, 21);
 			this.cmbOrders.TabIndex = 3;
-			this.cmbOrders.SelectedIndexChanged += new System.EventHandler(this.cmdOrders_SelectedIndexChanged);
+			this.cmbOrders.SelectedIndexChanged += new System.EventHandler(this.cmbOrders_SelectedIndexChanged);
 			// 
 			// label2
 			// 
@@ -208,7 +208,7 @@ namespace XSDGeneratedClassDemo_CSharp
 				try
 				{
 					using (StreamReader sr = new StreamReader(openXMLFile.FileName))
-						o = (orders)xs.Deserialize(sr);
+						oOrders = (orders)xs.Deserialize(sr);
 				}
 				catch (InvalidOperationException ex)
 				{
@@ -220,10 +220,10 @@ namespace XSDGeneratedClassDemo_CSharp
 
 				// Place the order list into the Order combobox.
 				cmbOrders.Items.Clear();
-				// Combo entry i stands for o.order[i], and the selection handler relies on that
+				// Combo entry i stands for oOrders.order[i], and the selection handler relies on that
 				// order, so entries must stay in array order.
 				// order is null when the file holds no order.
-				for(int i=0;o.order != null && i<o.order.Length;i++)
+				for(int i=0;oOrders.order != null && i<oOrders.order.Length;i++)
 					cmbOrders.Items.Add("Order " + (i+1).ToString());
 
 				// Reset the cursor.
@@ -231,7 +231,7 @@ namespace XSDGeneratedClassDemo_CSharp
 			}
 		}
 
-		private void cmdOrders_SelectedIndexChanged(object sender, System.EventArgs e)
+		private void cmbOrders_SelectedIndexChanged(object sender, System.EventArgs e)
 		{
 			// Get the index of the current selection.
 			int index = cmbOrders.SelectedIndex;
@@ -240,7 +240,7 @@ namespace XSDGeneratedClassDemo_CSharp
 			if (index < 0)
 				return;
 			// Grab the order for the changed selection.
-			ordersOrder oOrder = o.order[index];
+			ordersOrder oOrder = oOrders.order[index];
 			// Populate the order date.
 			lblOrderDate.Text = oOrder.date.ToLongDateString();
 			//Popuate the customer text box.
@@ -256,11 +256,11 @@ namespace XSDGeneratedClassDemo_CSharp
 			for(int i=0;i<oOrder.items.Length;i++)
 			{
 				ordersOrderItem oItem = oOrder.items[i];
-				ListViewItem lootem = new ListViewItem(oItem.itemID);
+				ListViewItem listItem = new ListViewItem(oItem.itemID);
 				// quantity is an xsd:positiveInteger kept as a string, so it is shown exactly as
 				// written in the file.
-				lootem.SubItems.Add(oItem.quantity);
-				lstItemInfo.Items.Add(lootem);
+				listItem.SubItems.Add(oItem.quantity);
+				lstItemInfo.Items.Add(listItem);
 			}
 		}
 	}
